@@ -515,6 +515,10 @@ Public Class FormMain
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Process.Start(LinkLabel1.Tag.ToString())
     End Sub
+
+    Private Sub LinkcnfBackupPC_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkcnfBackupPC.LinkClicked
+        Process.Start(LinkcnfBackupPC.Tag.ToString())
+    End Sub
     Private Sub ButtonInstallServices_Click(sender As Object, e As EventArgs) Handles ButtonInstallServices.Click
         Dim myostype = My.Computer.Info.OSVersion
         Dim mycmdinstalls As String
@@ -818,7 +822,7 @@ Public Class FormMain
         End If
     End Sub
 
-    Private Sub GroupBox1_MouseHover(sender As Object, e As EventArgs) Handles GroupBox2.MouseHover
+    Private Sub GroupBox1_MouseHover(sender As Object, e As EventArgs) Handles GroupBox1.MouseHover
         If My.Computer.FileSystem.FileExists(mycnfsecretsfile) Then
             LabelSecFile.Text = "Secrets File Exists"
         Else
