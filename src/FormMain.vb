@@ -12,10 +12,13 @@ Public Class FormMain
     Public rsyncdpath As String = "C:\rsyncd"
     Public logfile = "c:\rsyncd\vsslog.log"
     ''' <summary>
-    ''' Captured once when the form is created, so every log entry written in this session
-    ''' carries that same timestamp.
+    ''' Read at each use, so every log entry carries the time it is written.
     ''' </summary>
-    Public mydatetime = Now & " -- "
+    Public ReadOnly Property mydatetime As String
+        Get
+            Return Now & " -- "
+        End Get
+    End Property
     Public timeleft As Integer
     ''' <summary>
     ''' ButtonCnfAdd_Click rewrites this field to forward slashes. Later uses in the same
@@ -721,10 +724,10 @@ Public Class FormMain
         "vshadow -el=%shadow_id_1%,c:\shadow" & vbCrLf
         callstreamNew(rsyncdpath & "\vss-start.cmd", myvssstcmd)
 
-        ' This script does not call setvar1.cmd itself. %shadow_set_id% must already be set in
-        ' the environment that runs it, or vshadow gets an empty id.
+        ' setvar1.cmd, saved by vss-start.cmd, sets %shadow_set_id% in this new interpreter.
         Dim myvssendcmd As String = vbCrLf &
         "cd c:\rsyncd" & vbCrLf &
+        "call setvar1.cmd" & vbCrLf &
         "vshadow.exe -dx=%shadow_set_id%" & vbCrLf &
         "rmdir c:\shadow"
         callstreamNew(rsyncdpath & "\vss-end.cmd", myvssendcmd)
@@ -888,7 +891,7 @@ Public Class FormMain
 
     ''' <summary>
     ''' Counts every process whose name begins with the given text, so both "rsync" and "rsyncd"
-    ''' match. The result is always False; callers get only the log entry and message.
+    ''' match. The result tells whether any was found.
     ''' </summary>
     Function IsProcessRunning(ByVal name As String) As Boolean
         Dim iProcessCount As Integer
@@ -907,7 +910,7 @@ Public Class FormMain
             MsgBox("It appears that rsync is already running." &
            vbCrLf & "Click 'Remove Services' on the 'Install Services' tab before Installing the Service again.")
         End If
-        Return False
+        Return iProcessCount > 0
     End Function
 
     ''' <summary>

@@ -113,6 +113,38 @@ Public Class FormMainTests
     End Sub
 
     <Fact>
+    Public Sub LogEntriesCarryTheTimeTheyAreWritten()
+        StartForm()
+        Threading.Thread.Sleep(1100)
+        GoToTab(1)
+        AddSecret("backup", "pw1")
+
+        Dim times = File.ReadAllLines("c:\rsyncd\vsslog.log").Select(
+            Function(line) DateTime.Parse(line.Split({" -- "}, StringSplitOptions.None)(0)))
+        Assert.True(times.Last() > times.First())
+    End Sub
+
+    <Fact>
+    Public Sub StartWarnsWhenRsyncIsAlreadyRunning()
+        Process.Start("cp", "/bin/sleep rsyncd").WaitForExit()
+        Dim rsyncd = Process.Start(Path.Combine(folder, "rsyncd"), "60")
+        Dim messages As List(Of String)
+        Dim found As Boolean
+        Try
+            messages = Answer(Sub() StartForm())
+            Answer(Sub() found = form.IsProcessRunning("rsync"))
+        Finally
+            Process.GetProcessById(rsyncd.Id).Kill()
+            rsyncd.WaitForExit()
+        End Try
+
+        Assert.Contains("It appears that rsync is already running." & vbCrLf, messages.Single())
+        Assert.Contains(File.ReadAllLines("c:\rsyncd\vsslog.log"), Function(line) line.EndsWith("Looks like rsyncd is running."))
+        Assert.True(found)
+        Assert.False(form.IsProcessRunning("rsync"))
+    End Sub
+
+    <Fact>
     Public Sub NextButtonsReachEachTabInTurn()
         StartForm()
         Dim reached As New List(Of String)
@@ -312,7 +344,8 @@ Public Class FormMainTests
         Next
         Assert.Equal("9", XDocument.Load("C:\rsyncd\VSSBackupPC.xml").Descendants("vsshour").Single().Value)
         Assert.Contains("vshadow -el=%shadow_id_1%,c:\shadow", File.ReadAllText("C:\rsyncd\vss-start.cmd"))
-        Assert.Contains("vshadow.exe -dx=%shadow_set_id%", File.ReadAllText("C:\rsyncd\vss-end.cmd"))
+        Assert.Equal({"", "cd c:\rsyncd", "call setvar1.cmd", "vshadow.exe -dx=%shadow_set_id%", "rmdir c:\shadow"},
+                     File.ReadAllLines("C:\rsyncd\vss-end.cmd"))
         Dim hostJournal = Journal()
         Assert.Matches("(?m)^cygrunsrv\.exe -I rsyncd .*-p c:/rsyncd/rsync\.exe -a ""--config=c:/rsyncd/rsyncd\.conf --daemon --no-detach""$", hostJournal)
         Assert.Contains("cygrunsrv.exe --start rsyncd", hostJournal)
