@@ -214,10 +214,11 @@ Public Class FormMain
         writelog("Checking if VSS is checked or not")
         ' The shadow copy is made only of C: and exposed at c:\shadow (see Createvssfiles), so
         ' VSS paths swap the drive root for "\shadow\". Example: C:\Users\bob becomes
-        ' /shadow/Users/bob with VSS and /Users/bob without it.
-        If Check2DoNotUse.Checked = False Then
+        ' /shadow/Users/bob with VSS and /Users/bob without it. Those paths start at C:\, so
+        ' other drives keep their DOS style path: D:\Data becomes D:/Data.
+        If Check2DoNotUse.Checked = False And mycnfsecrootfolder = "C:\" Then
             cnfsecpath = cnfsecpath.Replace(mycnfsecrootfolder, "\shadow\")
-        Else
+        ElseIf mycnfsecrootfolder = "C:\" Then
             cnfsecpath = cnfsecpath.Replace(mycnfsecrootfolder, "\")
         End If
         writelog("Changing path \ to /")
@@ -417,9 +418,13 @@ Public Class FormMain
     Private Sub ButtonCnfEdit_Click(sender As Object, e As EventArgs) Handles ButtonCnfEdit.Click
         Dim strConfsection As String
         ' The button text is the only edit state: "Manual Edit" loads the file and "Save"
-        ' writes it back. Loading expects rsyncd.conf to exist; ReadAllText raises
-        ' FileNotFoundException otherwise.
+        ' writes it back. Loading needs rsyncd.conf to exist.
         If ButtonCnfEdit.Text = "Manual Edit" Then
+            If My.Computer.FileSystem.FileExists(mycnfconffile) = False Then
+                MsgBox("Add a section on the Rsyncd.Conf tab before editing the rsyncd.conf file.",
+                       MsgBoxStyle.OkOnly, "No Conf File Found")
+                Exit Sub
+            End If
             strConfsection = My.Computer.FileSystem.ReadAllText(mycnfconffile)
             TextCnfManual.Text = strConfsection
             ButtonCnfEdit.Text = "Save"
@@ -544,7 +549,7 @@ Public Class FormMain
             Exit Sub
         End If
 
-        If Not System.Text.RegularExpressions.Regex.IsMatch(cmdfwbackupip, "^[0-9]{1,3}(\.[0-9]{1,3}){0,2}$") Then
+        If Not System.Text.RegularExpressions.Regex.IsMatch(cmdfwbackupip, "^[0-9]{1,3}(\.[0-9]{1,3}){2}$") Then
             MsgBox("Enter first three octets of host network where BackupPC is located." &
            vbCrLf & "Example: 192.168.1", MsgBoxStyle.OkOnly, "Invalid Host IP")
             writelog("Host IP Invalid")
@@ -621,9 +626,9 @@ Public Class FormMain
         writelog("Finished Installing Services")
         writelog("Adding Firewall Rules")
 
-        mycmdfwinstalls = "netsh advfirewall firewall add rule name=""Private Allow 873"" dir=in action=allow localport=873 protocol=tcp profile=private localip=" & cmdfwbackupip & ".0/" & cmdfwsubmask & vbCrLf
-        mycmdtskillinstalls = "netsh advfirewall firewall add rule name=""Private Allow rSyncd"" dir=in action=allow program=c:\rsyncd\rsync.exe profile=private localip=" & cmdfwbackupip & ".0/" & cmdfwsubmask & vbCrLf
-        mycmdtskmiedinstalls = "netsh advfirewall firewall add rule name=""Private ICMP V4"" dir=in action=allow protocol=icmpv4 profile=Private localip=" & cmdfwbackupip & ".0/" & cmdfwsubmask & vbCrLf
+        mycmdfwinstalls = "netsh advfirewall firewall add rule name=""Private Allow 873"" dir=in action=allow localport=873 protocol=tcp profile=private remoteip=" & cmdfwbackupip & ".0/" & cmdfwsubmask & vbCrLf
+        mycmdtskillinstalls = "netsh advfirewall firewall add rule name=""Private Allow rSyncd"" dir=in action=allow program=c:\rsyncd\rsync.exe profile=private remoteip=" & cmdfwbackupip & ".0/" & cmdfwsubmask & vbCrLf
+        mycmdtskmiedinstalls = "netsh advfirewall firewall add rule name=""Private ICMP V4"" dir=in action=allow protocol=icmpv4 profile=Private remoteip=" & cmdfwbackupip & ".0/" & cmdfwsubmask & vbCrLf
 
         writelog("Creating Tasks")
         ' The XML files are named without a path, so the batch must cd to c:\rsyncd first. The

@@ -238,7 +238,8 @@ Public Class FormMainTests
         Assert.Equal(3, Count(conf, "auth users = backup root " & vbCrLf))
         Assert.Equal(3, Count(conf, "hosts allow = 192.168.1.100" & vbCrLf))
         Assert.Contains("[UserFolder]" & vbCrLf, conf)
-        Assert.Contains("Path = /shadow/srv" & vbCrLf, conf)
+        ' Under Mono the root of /srv is "/", a drive other than C:, so even with VSS it keeps its path.
+        Assert.Contains("Path = /srv" & vbCrLf, conf)
         Assert.Contains("secrets file = C:/rsyncd/rsyncd.secrets" & vbCrLf, conf)
         Assert.Matches("\[cDrive\][^\[]*\[Docs\]\r\n +path = /srv\r\n +comment = User Folder\r\n", conf)
         Assert.Contains("read only = True" & vbCrLf & "                list = False", conf)
@@ -264,9 +265,12 @@ Public Class FormMainTests
 
     <Fact>
     Public Sub ManualEditLoadsSavesAndReloadsTheConf()
-        File.WriteAllText("C:\rsyncd\rsyncd.conf", "[UserFolder]")
         StartForm()
         GoToTab(3)
+        Dim noConf = Answer(Sub() form.ButtonCnfEdit.PerformClick())
+        Assert.StartsWith("No Conf File Found: ", noConf.Single())
+        Assert.Equal("Manual Edit", form.ButtonCnfEdit.Text)
+        File.WriteAllText("C:\rsyncd\rsyncd.conf", "[UserFolder]")
 
         form.ButtonCnfEdit.PerformClick()
         Assert.Equal("[UserFolder]", form.TextCnfManual.Text)
@@ -350,7 +354,7 @@ Public Class FormMainTests
         Assert.Matches("(?m)^cygrunsrv\.exe -I rsyncd .*-p c:/rsyncd/rsync\.exe -a ""--config=c:/rsyncd/rsyncd\.conf --daemon --no-detach""$", hostJournal)
         Assert.Contains("cygrunsrv.exe --start rsyncd", hostJournal)
         Assert.Equal(3, Count(hostJournal, "netsh advfirewall firewall add rule name="))
-        Assert.Equal(3, Count(hostJournal, " localip=10.1.2.0/24" & vbLf))
+        Assert.Equal(3, Count(hostJournal, " remoteip=10.1.2.0/24" & vbLf))
         Assert.Contains("schtasks /create /tn ""Remove VSS Logon"" /XML vsslogon.xml", hostJournal)
         Assert.Contains("schtasks /create /tn ""Remove VSS Midnight"" /XML vssmidnight.xml", hostJournal)
         Assert.Contains("schtasks /create /RU SYSTEM /tn ""rsync-vss"" /XML rsyncbackuppc.xml", hostJournal)
