@@ -148,7 +148,7 @@ Public Class FormMain
 
     Private Sub ButtonCnfAdd_Click(sender As Object, e As EventArgs) Handles ButtonCnfAdd.Click
         Dim mycnfsec As String
-        Dim myghlcnfrsyncdsection As String
+        Dim mynewcnffile As String
         Dim cnfsecname As String = TextCnfName.Text
         Dim cnfsecpath As String = TextCnfPath.Text
         Dim cnfseccomment As String = TextCnfComment.Text
@@ -156,7 +156,7 @@ Public Class FormMain
         Dim cnfsecstrictmode As Boolean = CheckStrictMode.Checked
         Dim cnfsecreadonly As Boolean = CheckReadOnly.Checked
         Dim cnfseclist As Boolean = CheckList.Checked
-        Dim contcnfsecshost As String = TextCnfIP.Text
+        Dim cnfsechostsallow As String = TextCnfIP.Text
         Dim myContents As String
         Dim mycnfsecrootfolder As String
 
@@ -172,26 +172,22 @@ Public Class FormMain
 
         myContents = My.Computer.FileSystem.ReadAllText(mycnfsecretsfile)
         Dim atline As String
-        Dim myline As System.IO.StringReader
-        myline = New System.IO.StringReader(myContents)
-        Dim allsecurelines As String = ""
+        Dim mysecretsreader As System.IO.StringReader
+        mysecretsreader = New System.IO.StringReader(myContents)
         writelog("Reading rsyncd.secrets file while Adding .conf file")
         ' Builds "auth users" from the part of each secrets line before the first colon.
         ' Example: lines "backup:pw1" and "root:pw2" give "backup root ". A blank line adds
         ' just a space.
         Do
-            atline = myline.ReadLine()
+            atline = mysecretsreader.ReadLine()
             If atline Is Nothing Then
-
-                allsecurelines &= vbCrLf
-
                 Exit Do
             End If
-            Dim securefilelol As String()
-            securefilelol = atline.Split(":")
-            For AA = 0 To securefilelol.GetUpperBound(0)
+            Dim securelinefields As String()
+            securelinefields = atline.Split(":")
+            For AA = 0 To securelinefields.GetUpperBound(0)
                 If AA = 0 Then
-                    cnfsecauthusers = cnfsecauthusers & securefilelol(0) & " "
+                    cnfsecauthusers = cnfsecauthusers & securelinefields(0) & " "
                 End If
             Next
         Loop
@@ -261,7 +257,7 @@ Public Class FormMain
         "                comment = " & cnfseccomment & vbCrLf &
         "                auth users = " & cnfsecauthusers & vbCrLf &
         "                secrets file = " & mycnfsecretsfile & vbCrLf &
-        "                hosts allow = " & contcnfsecshost & vbCrLf &
+        "                hosts allow = " & cnfsechostsallow & vbCrLf &
         "                strict modes = " & cnfsecstrictmode & vbCrLf &
         "                read only = " & cnfsecreadonly & vbCrLf &
         "                list = " & cnfseclist & vbCrLf &
@@ -273,7 +269,7 @@ Public Class FormMain
             ' The [cDrive] module reuses this module's auth users and hosts allow. The pid
             ' file path here is the same file deleted at load, before install and after
             ' removal.
-            myghlcnfrsyncdsection = vbCrLf &
+            mynewcnffile = vbCrLf &
         "            #" & vbCrLf &
         "            # A sample rsyncd.conf file usable With BackupPC. This file does Not" & vbCrLf &
         "            # completely document all Of the settings For rsyncd.conf - see the" & vbCrLf &
@@ -371,7 +367,7 @@ Public Class FormMain
         "            #   a hostname: backupserver" & vbCrLf &
         "            #   a hostname pattern Using wildcards: backup*" & vbCrLf &
         "            #" & vbCrLf &
-        "                hosts allow = " & contcnfsecshost & vbCrLf &
+        "                hosts allow = " & cnfsechostsallow & vbCrLf &
         "            #" & vbCrLf &
         "            # Only allow clients To READ from the server. This prevents uploads" & vbCrLf &
         "            # from remote machines. If you wish To allow uploads, change this too" & vbCrLf &
@@ -397,13 +393,13 @@ Public Class FormMain
         "                comment = DO NOT DELETE-Used in creating the VSS" & vbCrLf &
         "                auth users = " & cnfsecauthusers & vbCrLf &
         "                secrets File = " & mycnfsecretsfile & vbCrLf &
-        "                hosts allow = " & contcnfsecshost & vbCrLf &
+        "                hosts allow = " & cnfsechostsallow & vbCrLf &
         "                strict modes = False" & vbCrLf &
         "                read only = True" & vbCrLf &
         "                List = False" & vbCrLf &
         vbCrLf
 
-            callstreamNew(mycnfconffile, myghlcnfrsyncdsection)
+            callstreamNew(mycnfconffile, mynewcnffile)
 
         End If
         writelog("Added .conf section successfully")
