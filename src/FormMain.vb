@@ -524,17 +524,18 @@ Public Class FormMain
         Process.Start(LinkcnfBackupPC.Tag.ToString())
     End Sub
     Private Sub ButtonInstallServices_Click(sender As Object, e As EventArgs) Handles ButtonInstallServices.Click
-        Dim myostype = My.Computer.Info.OSVersion
+        Dim myosversion = My.Computer.Info.OSVersion
         Dim mycmdinstalls As String
-        Dim mycmdremoveinstalls As String
+        Dim mycmdstartservice As String
         Dim mycmdfwinstalls As String
-        Dim mycmdtskillinstalls As String
-        Dim mycmdtskmiedinstalls As String
-        Dim mycmdxmlinstalls As String
+        Dim mycmdfwrsyncinstalls As String
+        Dim mycmdfwicmpinstalls As String
+        Dim mycmdtsklogoninstalls As String
+        Dim mycmdtskmidnightinstalls As String
+        Dim mycmdtskrsyncvssinstalls As String
         Dim cmdfwbackupip = TextfwIP.Text
         Dim cmdfwsubmask As String = SubMaskUpDown.Value
         Dim mytaskhours As String = VSSUpDown.Value
-        Dim mybatteryvalue As String = CheckBoxBattery.Checked
 
         writelog("Installing Services")
 
@@ -576,16 +577,16 @@ Public Class FormMain
         ' Keeps the text before the first dot as the major version. Example: "10.0.17763.0"
         ' gives "10" and "6.1.7601.65536" gives "6". The comparison below converts the string
         ' to a number.
-        myostype = LSet(myostype, myostype.IndexOf("."))
+        myosversion = LSet(myosversion, myosversion.IndexOf("."))
 
         ' Major version 10 and later register the service with the extra -i switch. Earlier
         ' versions use the same command without it.
-        If myostype < 10 Then
-            writelog(My.Computer.Info.OSFullName & "--" & myostype)
+        If myosversion < 10 Then
+            writelog(My.Computer.Info.OSFullName & "--" & myosversion)
             mycmdinstalls = "cygrunsrv.exe -I rsyncd -e CYGWIN=nontsec -p c:/rsyncd/rsync.exe -a " &
 """--config=c:/rsyncd/rsyncd.conf --daemon --no-detach"""
         Else
-            writelog(My.Computer.Info.OSFullName & "--" & myostype)
+            writelog(My.Computer.Info.OSFullName & "--" & myosversion)
             mycmdinstalls = "cygrunsrv.exe -I rsyncd -i -e CYGWIN=nontsec -p c:/rsyncd/rsync.exe -a " &
 """--config=c:/rsyncd/rsyncd.conf --daemon --no-detach"""
         End If
@@ -602,15 +603,13 @@ Public Class FormMain
             </VSSBackupPC>
         vsssettingsxml.Save("C:\rsyncd\VSSBackupPC.xml")
 
-        ' This variable is reused. Here it starts the service; further down it holds the
-        ' "Remove VSS Midnight" schtasks line.
-        mycmdremoveinstalls = "echo Starting the rsyncd Service" & vbCrLf &
+        mycmdstartservice = "echo Starting the rsyncd Service" & vbCrLf &
             "cygrunsrv.exe --start rsyncd" & vbCrLf
         writelog("writing install cmd")
         callstreamNew(myfwinstallcmd, "c: " & vbCrLf &
         "cd c:\rsyncd" & vbCrLf &
          mycmdinstalls & vbCrLf &
-         mycmdremoveinstalls & vbCrLf)
+         mycmdstartservice & vbCrLf)
         ' UseShellExecute runs the .cmd through the shell. WaitForExit blocks the form until
         ' the batch ends, so the service exists before the firewall and task steps.
         Dim p As New Process
@@ -623,15 +622,15 @@ Public Class FormMain
         writelog("Adding Firewall Rules")
 
         mycmdfwinstalls = "netsh advfirewall firewall add rule name=""Private Allow 873"" dir=in action=allow localport=873 protocol=tcp profile=private remoteip=" & cmdfwbackupip & ".0/" & cmdfwsubmask & vbCrLf
-        mycmdtskillinstalls = "netsh advfirewall firewall add rule name=""Private Allow rSyncd"" dir=in action=allow program=c:\rsyncd\rsync.exe profile=private remoteip=" & cmdfwbackupip & ".0/" & cmdfwsubmask & vbCrLf
-        mycmdtskmiedinstalls = "netsh advfirewall firewall add rule name=""Private ICMP V4"" dir=in action=allow protocol=icmpv4 profile=Private remoteip=" & cmdfwbackupip & ".0/" & cmdfwsubmask & vbCrLf
+        mycmdfwrsyncinstalls = "netsh advfirewall firewall add rule name=""Private Allow rSyncd"" dir=in action=allow program=c:\rsyncd\rsync.exe profile=private remoteip=" & cmdfwbackupip & ".0/" & cmdfwsubmask & vbCrLf
+        mycmdfwicmpinstalls = "netsh advfirewall firewall add rule name=""Private ICMP V4"" dir=in action=allow protocol=icmpv4 profile=Private remoteip=" & cmdfwbackupip & ".0/" & cmdfwsubmask & vbCrLf
 
         writelog("Creating Tasks")
         ' The XML files are named without a path, so the batch must cd to c:\rsyncd first. The
         ' task names must match the SchTasks /Delete lines in the removal handler.
-        mycmdxmlinstalls = "schtasks /create /tn ""Remove VSS Logon"" /XML vsslogon.xml" & vbCrLf
-        mycmdremoveinstalls = "schtasks /create /tn ""Remove VSS Midnight"" /XML vssmidnight.xml" & vbCrLf
-        mycmdinstalls = "schtasks /create /RU SYSTEM /tn ""rsync-vss"" /XML rsyncbackuppc.xml" & vbCrLf
+        mycmdtsklogoninstalls = "schtasks /create /tn ""Remove VSS Logon"" /XML vsslogon.xml" & vbCrLf
+        mycmdtskmidnightinstalls = "schtasks /create /tn ""Remove VSS Midnight"" /XML vssmidnight.xml" & vbCrLf
+        mycmdtskrsyncvssinstalls = "schtasks /create /RU SYSTEM /tn ""rsync-vss"" /XML rsyncbackuppc.xml" & vbCrLf
         ' All three task XML documents must be built and saved before the batch runs, because
         ' schtasks reads them from disk.
         xmlfileinfo()
@@ -648,11 +647,11 @@ Public Class FormMain
         callstreamNew(myfwinstallcmd, "c:" & vbCrLf &
          "cd c:\rsyncd" & vbCrLf &
          mycmdfwinstalls &
-         mycmdtskillinstalls &
-         mycmdtskmiedinstalls &
-         mycmdxmlinstalls &
-         mycmdremoveinstalls &
-         mycmdinstalls)
+         mycmdfwrsyncinstalls &
+         mycmdfwicmpinstalls &
+         mycmdtsklogoninstalls &
+         mycmdtskmidnightinstalls &
+         mycmdtskrsyncvssinstalls)
         ' The same Process object is reused. The cmd file at myfwinstallcmd was overwritten
         ' just above with the configuration commands.
         p.StartInfo.FileName = myfwinstallcmd
