@@ -26,7 +26,7 @@ Public Class FormMain
     ''' </summary>
     Public mycnfsecretsfile As String = rsyncdpath & "\rsyncd.secrets"
     Public mycnfconffile As String = rsyncdpath & "\rsyncd.conf"
-    Public myfwxmlinfo As XDocument
+    Public mytskxmlrsyncvss As XDocument
     Public bcnfedit As ToolTip
     ''' <summary>
     ''' One temporary batch file shared by install, configure and removal. Each step overwrites
@@ -37,7 +37,7 @@ Public Class FormMain
     ''' The task XMLs live in C:\rsyncd because the schtasks lines refer to them by bare file
     ''' name after "cd c:\rsyncd".
     ''' </summary>
-    Private myfwxmlfile = rsyncdpath & "\rsyncbackuppc.xml"
+    Private mytskxmlrsyncvssfile = rsyncdpath & "\rsyncbackuppc.xml"
     Public mytskxmllogon As XDocument
     Public mytskxmlmidnight As XDocument
     Private mytskxmllogonfile = rsyncdpath & "\vsslogon.xml"
@@ -460,7 +460,7 @@ Public Class FormMain
     ''' 'rsyncd' with EventID 0 and runs vss-backuppc.exe. IgnoreNew drops triggers that arrive
     ''' while a run is still active, and PT8H stops a run after 8 hours.
     ''' </summary>
-    Private Sub xmlfileinfo()
+    Private Sub Createxmlrsyncvss()
         ' S-1-5-18 is the well-known LocalSystem SID, matching /RU SYSTEM on the schtasks
         ' line. The embedded Boolean is written as lowercase "true" or "false".
         Dim xmlDoc As XDocument =
@@ -508,7 +508,7 @@ Public Class FormMain
         </Actions>
     </Task>
 
-        myfwxmlinfo = xmlDoc
+        mytskxmlrsyncvss = xmlDoc
     End Sub
 
     Private Sub LinkBackupPC_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkBackupPC.LinkClicked
@@ -633,7 +633,7 @@ Public Class FormMain
         mycmdtskrsyncvssinstalls = "schtasks /create /RU SYSTEM /tn ""rsync-vss"" /XML rsyncbackuppc.xml" & vbCrLf
         ' All three task XML documents must be built and saved before the batch runs, because
         ' schtasks reads them from disk.
-        xmlfileinfo()
+        Createxmlrsyncvss()
 
         writelog("Writing XML files")
         Createxmllogon()
@@ -642,8 +642,7 @@ Public Class FormMain
         mytskxmlmidnight.Save(mytskxmlmidnightfile)
 
         writelog("Configuring Computer")
-        ' myfwxmlinfo holds the "rsync-vss" task from xmlfileinfo, not a firewall setting.
-        myfwxmlinfo.Save(myfwxmlfile)
+        mytskxmlrsyncvss.Save(mytskxmlrsyncvssfile)
         callstreamNew(myfwinstallcmd, "c:" & vbCrLf &
          "cd c:\rsyncd" & vbCrLf &
          mycmdfwinstalls &
@@ -662,7 +661,7 @@ Public Class FormMain
         ' DeleteFile throws if a file is missing, so these deletes rely on every earlier save
         ' having succeeded.
         My.Computer.FileSystem.DeleteFile(myfwinstallcmd)
-        My.Computer.FileSystem.DeleteFile(myfwxmlfile)
+        My.Computer.FileSystem.DeleteFile(mytskxmlrsyncvssfile)
         My.Computer.FileSystem.DeleteFile(mytskxmllogonfile)
         My.Computer.FileSystem.DeleteFile(mytskxmlmidnightfile)
         writelog("Finished Installing and Configuring")
