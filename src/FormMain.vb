@@ -32,7 +32,7 @@ Public Class FormMain
     ''' One temporary batch file shared by install, configure and removal. Each step overwrites
     ''' it with callstreamNew.
     ''' </summary>
-    Public myfwinstallcmd As String = temppath & "\run_service.cmd"
+    Public myrunservicecmd As String = temppath & "\run_service.cmd"
     ''' <summary>
     ''' The task XMLs live in C:\rsyncd because the schtasks lines refer to them by bare file
     ''' name after "cd c:\rsyncd".
@@ -606,7 +606,7 @@ Public Class FormMain
         mycmdstartservice = "echo Starting the rsyncd Service" & vbCrLf &
             "cygrunsrv.exe --start rsyncd" & vbCrLf
         writelog("writing install cmd")
-        callstreamNew(myfwinstallcmd, "c: " & vbCrLf &
+        callstreamNew(myrunservicecmd, "c: " & vbCrLf &
         "cd c:\rsyncd" & vbCrLf &
          mycmdinstalls & vbCrLf &
          mycmdstartservice & vbCrLf)
@@ -615,7 +615,7 @@ Public Class FormMain
         Dim p As New Process
         p.StartInfo.UseShellExecute = True
         p.StartInfo.RedirectStandardOutput = False
-        p.StartInfo.FileName = myfwinstallcmd
+        p.StartInfo.FileName = myrunservicecmd
         p.Start()
         p.WaitForExit()
         writelog("Finished Installing Services")
@@ -643,7 +643,7 @@ Public Class FormMain
 
         writelog("Configuring Computer")
         mytskxmlrsyncvss.Save(mytskxmlrsyncvssfile)
-        callstreamNew(myfwinstallcmd, "c:" & vbCrLf &
+        callstreamNew(myrunservicecmd, "c:" & vbCrLf &
          "cd c:\rsyncd" & vbCrLf &
          mycmdfwinstalls &
          mycmdfwrsyncinstalls &
@@ -651,16 +651,16 @@ Public Class FormMain
          mycmdtsklogoninstalls &
          mycmdtskmidnightinstalls &
          mycmdtskrsyncvssinstalls)
-        ' The same Process object is reused. The cmd file at myfwinstallcmd was overwritten
+        ' The same Process object is reused. The cmd file at myrunservicecmd was overwritten
         ' just above with the configuration commands.
-        p.StartInfo.FileName = myfwinstallcmd
+        p.StartInfo.FileName = myrunservicecmd
         p.Start()
         p.WaitForExit()
         writelog("Finished Configuring Computer")
         Createvssfiles()
         ' DeleteFile throws if a file is missing, so these deletes rely on every earlier save
         ' having succeeded.
-        My.Computer.FileSystem.DeleteFile(myfwinstallcmd)
+        My.Computer.FileSystem.DeleteFile(myrunservicecmd)
         My.Computer.FileSystem.DeleteFile(mytskxmlrsyncvssfile)
         My.Computer.FileSystem.DeleteFile(mytskxmllogonfile)
         My.Computer.FileSystem.DeleteFile(mytskxmlmidnightfile)
@@ -792,13 +792,13 @@ Public Class FormMain
         "echo y|SchTasks /Delete /tn ""Remove VSS Midnight"" /f" & vbCrLf &
         "echo y|SchTasks /Delete /tn ""rsync-vss"" /f" & vbCrLf &
         "vss-end.cmd" & vbCrLf
-        Dim pr3 As New Process
-        callstreamNew(myfwinstallcmd, vbCrLf & mycmdremoveinstalls)
-        pr3.StartInfo.FileName = myfwinstallcmd
+        Dim p As New Process
+        callstreamNew(myrunservicecmd, vbCrLf & mycmdremoveinstalls)
+        p.StartInfo.FileName = myrunservicecmd
         writelog("Removing Services")
-        pr3.Start()
-        pr3.WaitForExit()
-        My.Computer.FileSystem.DeleteFile(myfwinstallcmd)
+        p.Start()
+        p.WaitForExit()
+        My.Computer.FileSystem.DeleteFile(myrunservicecmd)
         If My.Computer.FileSystem.FileExists(rsyncdpath & "\rsyncd.pid") Then
             My.Computer.FileSystem.DeleteFile(rsyncdpath & "\rsyncd.pid")
         End If

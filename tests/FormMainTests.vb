@@ -361,7 +361,7 @@ Public Class FormMainTests
         Assert.Equal(3, Count(hostJournal, "<DisallowStartIfOnBatteries>false</DisallowStartIfOnBatteries>"))
         Assert.Contains("<Command>C:\rsyncd\vss-backuppc.exe</Command>", hostJournal)
         Assert.Equal(2, Count(hostJournal, "<Command>c:\rsyncd\removevss.exe</Command>"))
-        Assert.False(File.Exists(form.myfwinstallcmd))
+        Assert.False(File.Exists(form.myrunservicecmd))
         For Each taskFile In {"rsyncbackuppc.xml", "vsslogon.xml", "vssmidnight.xml"}
             Assert.False(File.Exists("C:\rsyncd\" & taskFile))
         Next
@@ -385,6 +385,6 @@ Public Class FormMainTests
                       "echo y|SchTasks /Delete /tn ""rsync-vss"" /f", "vss-end.cmd"},
                      File.ReadAllLines("windows-host.log"))
         Assert.False(File.Exists("C:\rsyncd\rsyncd.pid"))
-        Assert.False(File.Exists(form.myfwinstallcmd))
+        Assert.False(File.Exists(form.myrunservicecmd))
     End Sub
 End Class
