@@ -94,7 +94,7 @@ Public Class FormMain
             writelog("Logfile will be removed and created again when it reaches 2MB")
         End If
         ' Get file size
-        Dim bytes As String = FileLen(logfile).ToString()
+        Dim bytes As Long = FileLen(logfile)
 
         ' Convert to kilobytes
         Dim kb As Double = bytes / 1024
@@ -102,7 +102,7 @@ Public Class FormMain
         ' Shows the size before any rotation below.
         TextLogSize.Text = Math.Round(kb, 2)
 
-        If bytes / 1024 > 2048 Then
+        If kb > 2048 Then
             My.Computer.FileSystem.DeleteFile(logfile)
             callstreamNew(logfile, mydatetime & "Create New Log File")
             writelog("Logfile will be removed and created again when it reaches 2MB")
@@ -767,7 +767,7 @@ Public Class FormMain
                MsgBoxStyle.OkOnly)
             Exit Sub
         End If
-        Dim mysecrets As String = TextPuser.Text.ToString & ":" & TextPpass.Text.ToString
+        Dim mysecrets As String = TextPuser.Text & ":" & TextPpass.Text
         callstreamAppend(mycnfsecretsfile, mysecrets)
 
         TextPuser.Text = ""
@@ -896,9 +896,6 @@ Public Class FormMain
         Dim iProcessCount As Integer
         For Each pr As Process In Process.GetProcesses
             If pr.ProcessName.StartsWith(name) Then
-                pr.Id.ToString()
-                pr.WorkingSet64.ToString()
-
                 iProcessCount += 1
             End If
         Next
